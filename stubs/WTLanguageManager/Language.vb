@@ -32,7 +32,8 @@ Namespace Classes
 
         Private Sub SetControls(ByVal vFormName As String, ByVal vControls As Control.ControlCollection)
             For Each vControl As Control In vControls
-                If _Texts.ContainsKey(vFormName & "." & vControl.Name) Then vControl.Text = _Texts(vFormName & "." & vControl.Name)
+                Dim vText As String = Nothing
+                If _Texts.TryGetValue(vFormName & "." & vControl.Name, vText) Then vControl.Text = vText
                 SetControls(vFormName, vControl.Controls)
             Next
         End Sub
