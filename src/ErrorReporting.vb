@@ -144,7 +144,7 @@ Namespace Errors
             vReport.AppendLine("Processors: " & Environment.ProcessorCount)
             vReport.AppendLine("64-bit OS: " & Environment.Is64BitOperatingSystem)
             vReport.AppendLine("Email: " & _Email)
-            vReport.AppendLine("Comments: " & Encoding.ASCII.GetString(_Comments))
+            vReport.AppendLine("Comments: " & Encoding.UTF8.GetString(_Comments))
             SyncLock _Errors
                 For Each vError As XElement In _Errors
                     vReport.AppendLine(String.Format("{0} {1}: {2}", vError.@Time, vError.@Source, vError.@Message))

@@ -25,7 +25,7 @@ Public Class frmSubmitErrorReport
             txtEmail.Text = ErrorReporting.Email
 
             'Populate the comments value to the Textbox
-            txtComments.Text = System.Text.Encoding.ASCII.GetString(ErrorReporting.Comments)
+            txtComments.Text = System.Text.Encoding.UTF8.GetString(ErrorReporting.Comments)
 
             'Set image for buttons
             btnSaveToDisk.Image = My.Resources.save
@@ -109,9 +109,10 @@ Public Class frmSubmitErrorReport
             ErrorReporting.SubmitReportOnThread()
         Catch ex As Exception
             ErrorReporting.AddError(ex.Message, "frmSubmitErrorReport.btnSendEmail_Click")
+            vIsValid = False
         Finally
             Me.Enabled = True
-            ' If submission throws, vIsValid is still True, so the dialog still returns OK.
+            ' If submission throws, vIsValid is False, so the form stays open.
             If vIsValid Then
                 Me.DialogResult = Windows.Forms.DialogResult.OK
             End If
@@ -142,9 +143,8 @@ Public Class frmSubmitErrorReport
 
     Private Sub txtComments_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtComments.TextChanged
         Try
-            ' ASCII encoding turns every non-ASCII character into "?", and Load reads back those
-            ' bytes.
-            ErrorReporting.Comments = System.Text.Encoding.ASCII.GetBytes(txtComments.Text.Trim)
+            ' Stored as UTF-8 bytes, which Load reads back.
+            ErrorReporting.Comments = System.Text.Encoding.UTF8.GetBytes(txtComments.Text.Trim)
             ErrorReporting.Save()
         Catch ex As Exception
             ErrorReporting.AddError(ex.Message, "frmSubmitErrorReport.txtComments_TextChanged")

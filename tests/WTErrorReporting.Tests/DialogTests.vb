@@ -64,7 +64,7 @@ Public Class DialogTests
     Public Sub SubmitDialogShowsStoresAndDeclines()
         Dim vStored As ErrorReporting = NewErrorReporting()
         vStored.Email = "old@example.com"
-        vStored.Comments = System.Text.Encoding.ASCII.GetBytes("old note")
+        vStored.Comments = System.Text.Encoding.UTF8.GetBytes("old café")
         vStored.Save()
 
         NewErrorReporting()
@@ -72,7 +72,7 @@ Public Class DialogTests
             vForm.CustomMessage = "Custom text"
             vForm.Show()
             Assert.Equal("old@example.com", vForm.txtEmail.Text)
-            Assert.Equal("old note", vForm.txtComments.Text)
+            Assert.Equal("old café", vForm.txtComments.Text)
             Assert.StartsWith("Custom text" & vbCrLf & "There is some issue", vForm.lblMessage.Text)
 
             vForm.txtEmail.Text = " new@example.com "
@@ -82,7 +82,7 @@ Public Class DialogTests
         End Using
         Dim vSaved As ErrorReporting = NewErrorReporting()
         Assert.Equal("new@example.com", vSaved.Email)
-        Assert.Equal("caf?", System.Text.Encoding.ASCII.GetString(vSaved.Comments))
+        Assert.Contains("Comments: café", ReportOf(vSaved))
         Assert.True(vSaved.IsUserDenied)
         Assert.DoesNotContain("_Load", ReportOf(vSaved))
     End Sub
