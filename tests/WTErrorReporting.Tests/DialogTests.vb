@@ -82,16 +82,17 @@ Public Class DialogTests
         End Using
         Dim vSaved As ErrorReporting = NewErrorReporting()
         Assert.Equal("new@example.com", vSaved.Email)
-        Assert.Contains("Comments: café", ReportOf(vSaved))
+        Dim vReport As String = ReportOf(vSaved)
+        Assert.Contains("Comments: café", vReport)
         Assert.True(vSaved.IsUserDenied)
-        Assert.DoesNotContain("_Load", ReportOf(vSaved))
+        Assert.DoesNotContain("_Load", vReport)
     End Sub
 
     <Fact>
     Public Sub SaveToDiskWritesTheReportOrReturnsFalse()
         Dim vErrorReporting As ErrorReporting = NewErrorReporting()
         vErrorReporting.Email = "me@example.com"
-        vErrorReporting.Comments = System.Text.Encoding.ASCII.GetBytes("my note")
+        vErrorReporting.Comments = System.Text.Encoding.UTF8.GetBytes("my note")
         vErrorReporting.AddError("first failure", "Test.Source")
 
         Dim vReport As String = ReportOf(vErrorReporting)
