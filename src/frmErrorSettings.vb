@@ -6,10 +6,10 @@ Public Class frmErrorSettings
         Try
             Me.Icon = Icon.FromHandle(My.Resources.red_error.GetHicon())
 
-            Dim strMessage As String = GetStringByID(2000, "We are committed to improve the quality of the application.") & _
-                GetStringByID(2001, " We ask you to send error report to us with diagnostic information.") & _
-                GetStringByID(2002, " This report includes your hardware and OS information which help us to diagnose the problem.") & _
-                vbCrLf & vbCrLf & GetStringByID(2003, "This report does not include any personal information or the files you process with our application.")
+            Dim strMessage As String = GetStringByID("2000", "We are committed to improve the quality of the application.") & _
+                GetStringByID("2001", " We ask you to send error report to us with diagnostic information.") & _
+                GetStringByID("2002", " This report includes your hardware and OS information which help us to diagnose the problem.") & _
+                vbCrLf & vbCrLf & GetStringByID("2003", "This report does not include any personal information or the files you process with our application.")
             ' This replaces the designer text in lblMessage.
             lblMessage.Text = strMessage
 
@@ -71,7 +71,7 @@ Public Class frmErrorSettings
                     If ValidateEmailAddress(txtEmail.Text.Trim()) Then
                         .Email = txtEmail.Text.Trim()
                     Else
-                        MsgBox(GetStringByID(2004, "Invalid Email Address!"), MsgBoxStyle.Exclamation)
+                        MsgBox(GetStringByID("2004", "Invalid Email Address!"), MsgBoxStyle.Exclamation)
                         txtEmail.Focus()
                         ' Nothing has been stored yet, so an invalid address leaves both email and
                         ' option untouched and the dialog open.
